@@ -1,0 +1,3 @@
+Public Class Chooser
+
+End Class
