@@ -40,6 +40,36 @@ Public Class Form1Tests
                   End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SelectXlsInputWithOneSheetShowsItsRows()
+        WithForm1(Sub(form)
+                      Click(form, "btnInput", ChooseFile(TestData("addresses.xls")))
+                      Dim grid = Find(Of DataGridView)(form, "DataGridView1")
+                      Assert.Equal(2, grid.Rows.Count)
+                      Assert.Equal("Peoria", grid.Item(2, 1).Value)
+                      For Each combo In Combos
+                          Assert.Equal({"None", "ID", "Street", "City", "State", "Zip"}, Find(Of ComboBox)(form, combo).Items.Cast(Of String))
+                      Next
+                  End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SelectXlsInputWithSeveralSheetsLoadsTheOneChosen()
+        WithForm1(Sub(form)
+                      Click(form, "btnInput", ChooseFile(TestData("two-sheets.xls")),
+                            Sub(chooser)
+                                Dim sheets = Find(Of ListBox)(chooser, "lstTables")
+                                Assert.Equal({"First$", "Second$"}, sheets.Items.Cast(Of String))
+                                sheets.SelectedIndex = 1
+                                chooser.AcceptButton.PerformClick()
+                            End Sub)
+                      Dim grid = Find(Of DataGridView)(form, "DataGridView1")
+                      Assert.Equal(3, grid.Rows.Count)
+                      Assert.Equal("Joliet", grid.Item(1, 1).Value)
+                      Assert.Equal({"None", "Name", "City"}, Find(Of ComboBox)(form, "cboLabel").Items.Cast(Of String))
+                  End Sub)
+    End Sub
+
     <Theory>
     <InlineData("out", "out.kml")>
     <InlineData("out.KML", "out.KML")>
