@@ -23,18 +23,22 @@ Public Class Form1Tests
         Assert.False(processEnabled)
     End Sub
 
+    ' The grid shows rowCount rows, and every field combo holds "None" and then the columns.
+    Private Shared Sub AssertTableShown(ByVal form As Form, ByVal rowCount As Integer, ByVal ParamArray columns() As String)
+        Assert.Equal(rowCount, Find(Of DataGridView)(form, "DataGridView1").Rows.Count)
+        For Each combo In Combos
+            Assert.Equal({"None"}.Concat(columns), Find(Of ComboBox)(form, combo).Items.Cast(Of String))
+        Next
+    End Sub
+
     <Fact>
     Public Sub SelectXmlInputShowsSecondTableAndFillsCombos()
         WithForm1(Sub(form)
                       Click(form, "btnInput", ChooseFile(TestData("addresses.xml")))
-                      Dim grid = Find(Of DataGridView)(form, "DataGridView1")
-                      Assert.Equal(2, grid.Rows.Count)
-                      Assert.Equal("Smith & Sons", grid.Item(0, 0).Value)
-                      For Each combo In Combos
-                          Assert.Equal({"None", "ID", "Street", "City", "State", "Zip", "Country"}, Find(Of ComboBox)(form, combo).Items.Cast(Of String))
-                      Next
+                      AssertTableShown(form, 2, "ID", "Street", "City", "State", "Zip", "Country")
+                      Assert.Equal("Smith & Sons", Find(Of DataGridView)(form, "DataGridView1").Item(0, 0).Value)
                       Assert.True(Find(Of Button)(form, "btnOutput").Enabled)
-                      Assert.True(grid.Enabled)
+                      Assert.True(Find(Of DataGridView)(form, "DataGridView1").Enabled)
                       Assert.True(Find(Of GroupBox)(form, "GroupBox1").Enabled)
                       Assert.False(Find(Of Button)(form, "btnInput").Enabled)
                   End Sub)
@@ -44,12 +48,8 @@ Public Class Form1Tests
     Public Sub SelectXlsInputWithOneSheetShowsItsRows()
         WithForm1(Sub(form)
                       Click(form, "btnInput", ChooseFile(TestData("addresses.xls")))
-                      Dim grid = Find(Of DataGridView)(form, "DataGridView1")
-                      Assert.Equal(2, grid.Rows.Count)
-                      Assert.Equal("Peoria", grid.Item(2, 1).Value)
-                      For Each combo In Combos
-                          Assert.Equal({"None", "ID", "Street", "City", "State", "Zip"}, Find(Of ComboBox)(form, combo).Items.Cast(Of String))
-                      Next
+                      AssertTableShown(form, 2, "ID", "Street", "City", "State", "Zip")
+                      Assert.Equal("Peoria", Find(Of DataGridView)(form, "DataGridView1").Item(2, 1).Value)
                   End Sub)
     End Sub
 
@@ -63,10 +63,8 @@ Public Class Form1Tests
                                 sheets.SelectedIndex = 1
                                 chooser.AcceptButton.PerformClick()
                             End Sub)
-                      Dim grid = Find(Of DataGridView)(form, "DataGridView1")
-                      Assert.Equal(3, grid.Rows.Count)
-                      Assert.Equal("Joliet", grid.Item(1, 1).Value)
-                      Assert.Equal({"None", "Name", "City"}, Find(Of ComboBox)(form, "cboLabel").Items.Cast(Of String))
+                      AssertTableShown(form, 3, "Name", "City")
+                      Assert.Equal("Joliet", Find(Of DataGridView)(form, "DataGridView1").Item(1, 1).Value)
                   End Sub)
     End Sub
 
