@@ -253,6 +253,7 @@ Public Class Form1
         Dim j As Integer
         sw = System.IO.File.OpenText(txtInput.Text)
         ThedataSet.ReadXml(txtInput.Text, XmlReadMode.InferSchema)
+        sw.Close()
         ' The second table inferred from the XML is shown, so the file must be laid out so the
         ' address records land in that table.
         DataGridView1.DataSource = ThedataSet.Tables(1)
@@ -288,33 +289,36 @@ Public Class Form1
         theConnection.ConnectionString = DbPath
 
         theConnection.Open()
-        Dim theTables As DataTable = theConnection.GetSchema(OleDb.OleDbMetaDataCollectionNames.Tables)
+        Try
+            Dim theTables As DataTable = theConnection.GetSchema(OleDb.OleDbMetaDataCollectionNames.Tables)
 
-        ' Row 0 is used when the workbook has a single sheet.
-        Dim dr As DataRow = theTables.Rows(0)
-        If theTables.Rows.Count > 1 Then
-            'list all sheets in the excel file so that one of them can be selected
-            Dim chooseSheet As New Chooser
-            For Each dr In theTables.Rows
-                chooseSheet.lstTables.Items.Add(dr("TABLE_NAME").ToString)
-            Next
-            chooseSheet.lstTables.SelectedIndex = 0
-            chooseSheet.ShowDialog()
-            ' Sheet names were added in schema row order, so the list index matches the schema
-            ' row.
-            dr = theTables.Rows(chooseSheet.lstTables.SelectedIndex)
-        End If
+            ' Row 0 is used when the workbook has a single sheet.
+            Dim dr As DataRow = theTables.Rows(0)
+            If theTables.Rows.Count > 1 Then
+                'list all sheets in the excel file so that one of them can be selected
+                Dim chooseSheet As New Chooser
+                For Each dr In theTables.Rows
+                    chooseSheet.lstTables.Items.Add(dr("TABLE_NAME").ToString)
+                Next
+                chooseSheet.lstTables.SelectedIndex = 0
+                chooseSheet.ShowDialog()
+                ' Sheet names were added in schema row order, so the list index matches the schema
+                ' row.
+                dr = theTables.Rows(chooseSheet.lstTables.SelectedIndex)
+            End If
 
-        ' Sheet names can contain spaces or "$", so the name is bracketed in the query.
-        theCommand = New OleDb.OleDbCommand(("SELECT * FROM [" + dr("TABLE_NAME").ToString + "]"), theConnection)
-        theAdapter = New OleDb.OleDbDataAdapter
-        theAdapter.SelectCommand = theCommand
+            ' Sheet names can contain spaces or "$", so the name is bracketed in the query.
+            theCommand = New OleDb.OleDbCommand(("SELECT * FROM [" + dr("TABLE_NAME").ToString + "]"), theConnection)
+            theAdapter = New OleDb.OleDbDataAdapter
+            theAdapter.SelectCommand = theCommand
 
-        theXlsDataSet = New DataSet
-        theAdapter.Fill(theXlsDataSet)
-        Me.DataGridView1.DataSource = theXlsDataSet.Tables(0)
-        Me.DataGridView1.Refresh()
-        theConnection.Close()
+            theXlsDataSet = New DataSet
+            theAdapter.Fill(theXlsDataSet)
+            Me.DataGridView1.DataSource = theXlsDataSet.Tables(0)
+            Me.DataGridView1.Refresh()
+        Finally
+            theConnection.Close()
+        End Try
 
         cboStreet.Items.Add("None")
         cboCity.Items.Add("None")
