@@ -26,7 +26,7 @@ Public Class Form1
         If filext.ToLower = "xls" Then
             ProcessXLSFile(thefile)
         Else
-            ProcessXLMFile(thefile)
+            ProcessXMLFile(thefile)
         End If
         btnOutput.Enabled = True
         txtOutput.Enabled = True
@@ -247,7 +247,7 @@ Public Class Form1
 
 
     End Sub
-    Private Sub ProcessXLMFile(ByRef thefile As String)
+    Private Sub ProcessXMLFile(ByRef thefile As String)
         'this shoud process xml files that are saved in a specific format
         Dim sw As System.IO.StreamReader
         Dim j As Integer
