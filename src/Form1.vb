@@ -80,7 +80,7 @@ Public Class Form1
         Dim badzip As Integer, nocty As Integer, nostate As Integer
         Dim nozip As Integer, noaddress As Integer, counter As Integer
         Dim thefileWriter As System.IO.StreamWriter
-        Dim dotposition As Integer
+        Dim aptposition As Integer
 
         If txtInput.Text = "" Then
             MsgBox("Please set the input file name")
@@ -144,14 +144,14 @@ Public Class Form1
                             thestreet = DataGridView1.Item(j, i).Value.ToString
                             ' InStr is 1-based, so Left(s, pos - 1) keeps only the text before the
                             ' marker. For example, "12 Main St Apt 4" becomes "12 Main St ".
-                            dotposition = InStr(thestreet, "Apt ")
-                            If dotposition > 0 Then thestreet = Strings.Left(thestreet, dotposition - 1)
-                            dotposition = InStr(thestreet, "Apt.")
-                            If dotposition > 0 Then thestreet = Strings.Left(thestreet, dotposition - 1)
-                            dotposition = InStr(thestreet, "Apts ")
-                            If dotposition > 0 Then thestreet = Strings.Left(thestreet, dotposition - 1)
-                            dotposition = InStr(thestreet, "Apartment ")
-                            If dotposition > 0 Then thestreet = Strings.Left(thestreet, dotposition - 1)
+                            aptposition = InStr(thestreet, "Apt ")
+                            If aptposition > 0 Then thestreet = Strings.Left(thestreet, aptposition - 1)
+                            aptposition = InStr(thestreet, "Apt.")
+                            If aptposition > 0 Then thestreet = Strings.Left(thestreet, aptposition - 1)
+                            aptposition = InStr(thestreet, "Apts ")
+                            If aptposition > 0 Then thestreet = Strings.Left(thestreet, aptposition - 1)
+                            aptposition = InStr(thestreet, "Apartment ")
+                            If aptposition > 0 Then thestreet = Strings.Left(thestreet, aptposition - 1)
                             If Trim(thestreet).Length = 0 Then
                                 thestreet = ""
                                 noaddress += 1
@@ -249,11 +249,11 @@ Public Class Form1
     End Sub
     Private Sub ProcessXMLFile(ByRef thefile As String)
         'this shoud process xml files that are saved in a specific format
-        Dim sw As System.IO.StreamReader
+        Dim sr As System.IO.StreamReader
         Dim j As Integer
-        sw = System.IO.File.OpenText(txtInput.Text)
+        sr = System.IO.File.OpenText(txtInput.Text)
         ThedataSet.ReadXml(txtInput.Text, XmlReadMode.InferSchema)
-        sw.Close()
+        sr.Close()
         ' The second table inferred from the XML is shown, so the file must be laid out so the
         ' address records land in that table.
         DataGridView1.DataSource = ThedataSet.Tables(1)
@@ -283,10 +283,10 @@ Public Class Form1
         Dim theXlsDataSet As DataSet
 
         'create a connection
-        Dim DbPath As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & thefile & ";Extended Properties=""Excel 8.0;HDR=YES;"""
+        Dim theConnectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & thefile & ";Extended Properties=""Excel 8.0;HDR=YES;"""
 
         theConnection = New System.Data.OleDb.OleDbConnection
-        theConnection.ConnectionString = DbPath
+        theConnection.ConnectionString = theConnectionString
 
         theConnection.Open()
         Try
