@@ -21,7 +21,7 @@ Public Class Form1
         ' The extension is the three characters after the last dot, so at least three must follow
         ' it. "xls" goes to the Jet reader and anything else to the XML reader.
         dotpos = thefile.LastIndexOf(".")
-        filext = (thefile.Substring(dotpos + 1, 3))
+        filext = thefile.Substring(dotpos + 1, 3)
 
         If filext.ToLower = "xls" Then
             ProcessXLSFile(thefile)
@@ -99,9 +99,7 @@ Public Class Form1
         ' Every combo gets "None" as item 0, so this sum is 0 when City, State and Zip are all
         ' left at None.
         If Me.cboCity.SelectedIndex + Me.cboState.SelectedIndex + Me.cboZip.SelectedIndex = 0 Then
-            Dim str As String = _
-                    "At least one of the following fields must not be None:" + vbNewLine + "City, State, or Zip"
-            MsgBox(str)
+            MsgBox("At least one of the following fields must not be None:" + vbNewLine + "City, State, or Zip")
             Exit Sub
         End If
         counter = 0
@@ -308,7 +306,7 @@ Public Class Form1
             End If
 
             ' Sheet names can contain spaces or "$", so the name is bracketed in the query.
-            theCommand = New OleDb.OleDbCommand(("SELECT * FROM [" + dr("TABLE_NAME").ToString + "]"), theConnection)
+            theCommand = New OleDb.OleDbCommand("SELECT * FROM [" + dr("TABLE_NAME").ToString + "]", theConnection)
             theAdapter = New OleDb.OleDbDataAdapter
             theAdapter.SelectCommand = theCommand
 
